@@ -87,6 +87,12 @@ Public NotInheritable Class Outlook
             End Sub)
     End Sub
 
+    ''' <summary>A click on a link label, as a person makes it.</summary>
+    Public Shared Sub ClickLink(link As LinkLabel)
+        Dim onLinkClicked = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        onLinkClicked.Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
     ''' <summary>Lets the message loop run, so that timers tick.</summary>
     Public Shared Sub Wait(milliseconds As Integer)
         Thread.Sleep(milliseconds)
