@@ -2,7 +2,7 @@ Imports Microsoft.Office.Tools.Ribbon
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 Public Class Ribbon_Inspector_MailCompose
-    Private Sub Ribbon_MailCompose_Load(sender As Object, e As RibbonUIEventArgs)
+    Private Sub Ribbon_MailCompose_Load(sender As Object, e As RibbonUIEventArgs) Handles MyBase.Load
         Dim blnEnable As Boolean
 
         ' One registry flag shows or hides all five groups together.

@@ -94,6 +94,7 @@ Partial Class frmSendWithOptions
         '
         'TimerForDateTimePicker
         '
+        Me.TimerForDateTimePicker.Enabled = True
         Me.TimerForDateTimePicker.Interval = 500
         '
         'GroupBox_DefaultValue
