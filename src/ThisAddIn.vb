@@ -92,9 +92,10 @@ Public NotInheritable Class ThisAddIn
                 oEmailWithOptions = oActiveExplorer.ActiveInlineResponse
                 If oEmailWithOptions Is Nothing Then Exit Sub
                 ' This is a reference comparison, so only the inline draft itself triggers the
-                ' prompt.
-                If Item Is oEmailWithOptions Then
-                    goEmailWithOptions = Item 'This may be an unnecessary step.
+                ' prompt. The Send that subSendWithOptions makes for it finds it in
+                ' goEmailWithOptions and passes without a second prompt.
+                If Item Is oEmailWithOptions AndAlso Item IsNot goEmailWithOptions Then
+                    goEmailWithOptions = Item
 
                     subSendWithOptions()
 
@@ -104,6 +105,7 @@ Public NotInheritable Class ThisAddIn
                     Else
                         'Cancel sending of the email.
                         Cancel = True
+                        goEmailWithOptions = Nothing
 
                     End If
                 Else
