@@ -68,23 +68,29 @@ Public NotInheritable Class Outlook
         Return mail
     End Function
 
-    ''' <summary>What a person does in the next dialog of type T, once it is shown.</summary>
-    Public Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
-        Run(Sub()
-                Dim poll As New System.Windows.Forms.Timer With {.Interval = 20}
-                AddHandler poll.Tick, Sub()
-                                          Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                          If dialog Is Nothing Then Return
-                                          poll.Dispose()
-                                          Try
-                                              act(dialog)
-                                          Catch ex As Exception
-                                              mFailure = ex
-                                              dialog.Close()
-                                          End Try
-                                      End Sub
-                poll.Start()
-            End Sub)
+    ''' <summary>
+    ''' What a person does in the next dialog of type T (and title, if given) once it is shown;
+    ''' also from inside another dialog.
+    ''' </summary>
+    Public Shared Sub WhenShown(Of T As Form)(act As Action(Of T), Optional title As String = Nothing)
+        Dim watch = Sub()
+                        Dim poll As New System.Windows.Forms.Timer With {.Interval = 20}
+                        AddHandler poll.Tick, Sub()
+                                                  Dim dialog = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible AndAlso (title Is Nothing OrElse f.Text = title))
+                                                  If dialog Is Nothing Then Return
+                                                  poll.Dispose()
+                                                  dialog.BeginInvoke(Sub()
+                                                                         Try
+                                                                             act(dialog)
+                                                                         Catch ex As Exception
+                                                                             mFailure = ex
+                                                                             dialog.Close()
+                                                                         End Try
+                                                                     End Sub)
+                                              End Sub
+                        poll.Start()
+                    End Sub
+        If SynchronizationContext.Current Is mUi Then watch() Else Run(watch)
     End Sub
 
     ''' <summary>A click on a link label, as a person makes it.</summary>
