@@ -143,5 +143,6 @@ Public NotInheritable Class Outlook
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Run(Sub() mRuntime.Shutdown())
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Aid4Email", False)
     End Sub
 End Class
