@@ -7,7 +7,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 ''' </summary>
 Public Class Ribbon_Inspector_MailRead
 
-    Private Sub Ribbon_Main_Load(sender As Object, e As RibbonUIEventArgs)
+    Private Sub Ribbon_Main_Load(sender As Object, e As RibbonUIEventArgs) Handles MyBase.Load
         Group1.Visible = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email", "Show_GoToEmailsFolderButton", True)
     End Sub
 
