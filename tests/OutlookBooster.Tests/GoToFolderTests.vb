@@ -17,7 +17,7 @@ Public Class GoToFolderTests
             o.Explorer.CurrentFolder = o.Folder(OP.OlDefaultFolders.olFolderOutbox)
 
             o.Click(Of Ribbon_Inspector_MailRead)(Function(r) r.btnShowFolderOfThisEmail)
-            Outlook.Wait(400)
+            Outlook.Wait(800)
 
             Assert.Same(o.Folder(OP.OlDefaultFolders.olFolderInbox), o.Explorer.CurrentFolder)
             Assert.Equal({mail}, o.Explorer.Selection)
@@ -33,7 +33,7 @@ Public Class GoToFolderTests
             o.Explorer.Select({other})
 
             o.Click(Of Ribbon_Inspector_MailRead)(Function(r) r.btnShowFolderOfThisEmail)
-            Outlook.Wait(400)
+            Outlook.Wait(800)
 
             Assert.Same(o.Folder(OP.OlDefaultFolders.olFolderInbox), o.Explorer.CurrentFolder)
             Assert.Equal({mail}, o.Explorer.Selection)

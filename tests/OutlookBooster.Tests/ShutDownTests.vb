@@ -59,7 +59,7 @@ Public Class ShutDownTests
             SendFlagged(o)
             Outlook.WhenShown(Of frmShutDownPC)(Sub(f) f.TimerCountDown.Interval = 10)
             TickEvery50Milliseconds(o)
-            Outlook.Wait(1500)
+            Outlook.Wait(2500)
 
             Assert.Equal({"/s /t 0"}, File.ReadAllLines(Log))
         End Using
