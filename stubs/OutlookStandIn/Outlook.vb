@@ -14,7 +14,6 @@ Namespace Microsoft.Office.Interop.Outlook
     End Enum
 
     Public Enum OlInspectorClose
-        olSave = 0
         olDiscard = 1
     End Enum
 
@@ -480,8 +479,8 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly Property Ribbons As New List(Of RibbonBase)
         Public ReadOnly Property RibbonType As String
 
+        ''' <summary>The window closes; what was not saved is dropped (olDiscard).</summary>
         Public Sub Close(SaveMode As OlInspectorClose)
-            If SaveMode = OlInspectorClose.olSave Then CurrentItem.Save()
             mApp.CloseInspector(Me)
         End Sub
 
