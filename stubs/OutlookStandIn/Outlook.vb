@@ -479,7 +479,7 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly Property Ribbons As New List(Of RibbonBase)
         Public ReadOnly Property RibbonType As String
 
-        ''' <summary>The window closes; what was not saved is dropped (olDiscard).</summary>
+        ''' <summary>The window closes; the stand-in keeps no unsaved copy of the mail to drop.</summary>
         Public Sub Close(SaveMode As OlInspectorClose)
             mApp.CloseInspector(Me)
         End Sub
