@@ -161,11 +161,12 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly Property DefaultStore As Store
         Friend ReadOnly Property DefaultAccount As Account
 
+        Private Shared ReadOnly DefaultFolderNames As New Dictionary(Of OlDefaultFolders, String) From {
+            {OlDefaultFolders.olFolderInbox, "Inbox"}, {OlDefaultFolders.olFolderDrafts, "Drafts"},
+            {OlDefaultFolders.olFolderOutbox, "Outbox"}, {OlDefaultFolders.olFolderSentMail, "Sent Items"}}
+
         Public Function GetDefaultFolder(FolderType As OlDefaultFolders) As Folder
-            Dim names As New Dictionary(Of OlDefaultFolders, String) From {
-                {OlDefaultFolders.olFolderInbox, "Inbox"}, {OlDefaultFolders.olFolderDrafts, "Drafts"},
-                {OlDefaultFolders.olFolderOutbox, "Outbox"}, {OlDefaultFolders.olFolderSentMail, "Sent Items"}}
-            Return DefaultStore.Folders.First(Function(f) f.Name = names(FolderType))
+            Return DefaultStore.Folders.First(Function(f) f.Name = DefaultFolderNames(FolderType))
         End Function
 
         ''' <summary>Outlook's folder dialog: every folder of both stores; Cancel gives Nothing.</summary>
