@@ -8,16 +8,16 @@ Public Class Ribbon_Explorer
 
     ''' <summary>
     ''' grpItemImportance is published through gRibbonGroup_Importance so
-    ''' oActiveExplorer_SelectionChange can switch its buttons. When the registry value is missing,
-    ''' the default True keeps the group visible.
+    ''' oActiveExplorer_SelectionChange can switch its buttons. When the registry value or its key is
+    ''' missing, the default True keeps the group visible.
     ''' </summary>
     Private Sub Ribbon_Load(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonUIEventArgs) Handles MyBase.Load
         'Store the ribbon group in the global variable.
         gRibbonGroup_Importance = grpItemImportance
 
         'Show or hide this ribbon group depending on value stored in registry.
-        gRibbonGroup_Importance.Visible = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email", _
-                                                                        "Show_ImportanceButtons", True)
+        gRibbonGroup_Importance.Visible = If(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email", _
+                                                                        "Show_ImportanceButtons", True), True)
 
         'Perform the rest of actions is oActiveExplorer_SelectionChange() procedure in ThisAddIn.vb module, based on the selection of items in the Explorer window.
     End Sub

@@ -6,7 +6,7 @@ Public Class Ribbon_Inspector_MailCompose
         Dim blnEnable As Boolean
 
         ' One registry flag shows or hides all five groups together.
-        blnEnable = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_Inspector", True)
+        blnEnable = If(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_Inspector", True), True)
         Group1.Visible = blnEnable
         Group2.Visible = blnEnable
         Group3.Visible = blnEnable

@@ -8,7 +8,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 Public Class Ribbon_Inspector_MailRead
 
     Private Sub Ribbon_Main_Load(sender As Object, e As RibbonUIEventArgs) Handles MyBase.Load
-        Group1.Visible = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email", "Show_GoToEmailsFolderButton", True)
+        Group1.Visible = If(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email", "Show_GoToEmailsFolderButton", True), True)
     End Sub
 
     Private Sub btnShowFolderOfThisEmail_Click(sender As Object, e As RibbonControlEventArgs) Handles btnShowFolderOfThisEmail.Click
