@@ -27,7 +27,7 @@ Public NotInheritable Class ThisAddIn
         'Register values in registry if they don't exist yet.
         With My.Computer.Registry
 
-            .CurrentUser.CreateSubKey("Aid4Email")
+            .CurrentUser.CreateSubKey("Software\Aid4Email").Close()
 
             ' Each default is written only when GetValue returns Nothing, so values already stored
             ' survive restarts. SetValue with a full key name creates a missing key such as
@@ -35,6 +35,10 @@ Public NotInheritable Class ThisAddIn
             ' converting that text back.
             If .GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_Inspector", Nothing) Is Nothing Then
                 .SetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_Inspector", True)
+            End If
+
+            If .GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_ReadingPaneEditor", Nothing) Is Nothing Then
+                .SetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_ReadingPaneEditor", True)
             End If
 
             If .GetValue("HKEY_CURRENT_USER\Software\Aid4Email", "Show_ImportanceButtons", Nothing) Is Nothing Then
@@ -79,8 +83,6 @@ Public NotInheritable Class ThisAddIn
             End If
         Else
             ' Val stops at the second dot, so a version such as 15.0.4569.1506 gives 15.
-            ' EnableFor_ReadingPaneEditor is not seeded in Startup, so the default True applies
-            ' until it is written.
             Dim oEmailWithOptions As OP.MailItem
 
             'Show prompt YES/NO asking user if he/she wants to send email with options only when sending message is done directly in Reading Pane.

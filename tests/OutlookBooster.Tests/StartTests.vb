@@ -7,6 +7,7 @@ Public Class StartTests
     Public Sub StartSeedsTheDefaultsAndShowsTheImportanceGroup()
         Using o As New Outlook()
             Assert.Equal("True", Registry.GetValue(Outlook.Options, "EnableFor_Inspector", Nothing))
+            Assert.Equal("True", Registry.GetValue(Outlook.Options, "EnableFor_ReadingPaneEditor", Nothing))
             Assert.Equal("True", Registry.GetValue(Outlook.Main, "Show_ImportanceButtons", Nothing))
             Assert.Equal("True", Registry.GetValue(Outlook.Main, "Show_GoToEmailsFolderButton", Nothing))
             Assert.Equal(1, Registry.GetValue(Outlook.Options, "SaveMessageCopy_DefaultValueStoredInRadioButtons", Nothing))
