@@ -90,7 +90,9 @@ Public NotInheritable Class ThisAddIn
             If Val(gappOutlook.Version) >= 15 _
             AndAlso My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "EnableFor_ReadingPaneEditor", True) = True Then
                 ' ActiveInlineResponse is Nothing when no reply is being edited in the Reading
-                ' Pane. Such sends pass through without a prompt.
+                ' Pane, and oActiveExplorer when Outlook started without a main window. Such sends
+                ' pass through without a prompt.
+                If oActiveExplorer Is Nothing Then Exit Sub
                 oEmailWithOptions = oActiveExplorer.ActiveInlineResponse
                 If oEmailWithOptions Is Nothing Then Exit Sub
                 ' This is a reference comparison, so only the inline draft itself triggers the
