@@ -10,7 +10,7 @@ Public Class frmSendWithOptions
     Dim moRule As Outlook.Rule
     Dim mstrFolder As String
 
-    Private Sub frmSendDeferredEmails_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmSendWithOptions_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim vntstrDelayButtons_WhichWillHaveFocusByDefault As String
         Dim vntSaveMessageCopy_DefaultValue As Object
         Dim vntDelayButtons_WhichWasUsedLastTime As String
@@ -150,7 +150,7 @@ Public Class frmSendWithOptions
         tp.SetToolTip(chkTurnOffPC, "If you mark Email with this option, Aid4Email will automatically look for this Email in 'Sent' folder." & vbCrLf & "Once the Email is sent out and its copy moved to 'Sent' folder, the PC will automatically shut-down." & vbCrLf & "Make sure your Outlook is configured to save sent Emails in 'Sent' folder, else shut-down won't work.")
     End Sub
 
-    Private Sub frmSendDeferredEmails_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub frmSendWithOptions_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         'is POP or IMAP account - then do not enable Rules functionality, just disable it 
         If goEmailWithOptions.SendUsingAccount.AccountType <> Outlook.OlAccountType.olExchange Then
             Call subNoExchangeAccess()
@@ -195,7 +195,7 @@ Public Class frmSendWithOptions
     ''' -1 and False is 0, so the radio-button sum is negative. For example, with Unchecked selected
     ''' it is 1*0 + 2*(-1) + 3*0 = -2, and Abs gives 2. Load reads this back as 1, 2 or 3.
     ''' </summary>
-    Private Sub frmSendLater_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
+    Private Sub frmSendWithOptions_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
         'Save settings in Windows Registry
         With My.Computer.Registry
             'Save the default value for save-message checkbox value:
@@ -225,20 +225,20 @@ Public Class frmSendWithOptions
     End Sub
 
     Private Sub ctlLinkToFolder_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ctlLinkToFolder.LinkClicked
-        Dim iLinkClicked As Outlook.Folder
+        Dim oFolderPicked As Outlook.Folder
         Dim strFolderPath As String
         Dim iCtr As Int16
 
-        iLinkClicked = gappOutlook.Session.PickFolder
+        oFolderPicked = gappOutlook.Session.PickFolder
 
         'if user has not selected any folder in pop-up folder-picking window then do nothing
-        If iLinkClicked Is Nothing Then
+        If oFolderPicked Is Nothing Then
             Exit Sub
         End If
 
         '*****if target folder is in NON-Exchange account then Outlook will be unable to move Email to different type of account******
-        If iLinkClicked.Store.ExchangeStoreType = Outlook.OlExchangeStoreType.olNotExchange Then
-            MessageBox.Show("You specified folder within non-Exchange account " & iLinkClicked.Store.DisplayName & vbCrLf & vbCrLf & "Select a folder within Exchange mail account!", "Copying into folder requires that the target folder is within Exchange mail account", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If oFolderPicked.Store.ExchangeStoreType = Outlook.OlExchangeStoreType.olNotExchange Then
+            MessageBox.Show("You specified folder within non-Exchange account " & oFolderPicked.Store.DisplayName & vbCrLf & vbCrLf & "Select a folder within Exchange mail account!", "Copying into folder requires that the target folder is within Exchange mail account", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             '***************
             'cycle through all of the rules, testing to see if this was the rule called mcstrRuleName
@@ -274,7 +274,7 @@ Public Class frmSendWithOptions
             '***************
             'now add actions
             moRule.Actions.CopyToFolder.Enabled = True
-            moRule.Actions.CopyToFolder.Folder = iLinkClicked
+            moRule.Actions.CopyToFolder.Folder = oFolderPicked
             ' Clears that marker category as part of the rule's actions.
             moRule.Actions.ClearCategories.Enabled = True
             moRule.Enabled = True
