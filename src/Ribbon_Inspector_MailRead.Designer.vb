@@ -46,7 +46,7 @@ Partial Class Ribbon_Inspector_MailRead
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Ribbon_Inspector_MailRead))
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer_SelectThisEmail = New System.Windows.Forms.Timer(Me.components)
         Me.Tab1 = Me.Factory.CreateRibbonTab
         Me.Group1 = Me.Factory.CreateRibbonGroup
         Me.btnShowFolderOfThisEmail = Me.Factory.CreateRibbonButton
@@ -54,10 +54,10 @@ Partial Class Ribbon_Inspector_MailRead
         Me.Group1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Timer1
+        'Timer_SelectThisEmail
         '
-        Me.Timer1.Interval = 200
-        Me.Timer1.Tag = "Tento timer musí být defaultně deaktivovaný, tj. Enabled = False "
+        Me.Timer_SelectThisEmail.Interval = 200
+        Me.Timer_SelectThisEmail.Tag = "Tento timer musí být defaultně deaktivovaný, tj. Enabled = False "
         '
         'Tab1
         '
@@ -100,5 +100,5 @@ Partial Class Ribbon_Inspector_MailRead
     Friend WithEvents Tab1 As Microsoft.Office.Tools.Ribbon.RibbonTab
     Friend WithEvents Group1 As Microsoft.Office.Tools.Ribbon.RibbonGroup
     Friend WithEvents btnShowFolderOfThisEmail As Microsoft.Office.Tools.Ribbon.RibbonButton
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer_SelectThisEmail As System.Windows.Forms.Timer
 End Class

@@ -7,7 +7,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 ''' </summary>
 Public Class Ribbon_Inspector_MailRead
 
-    Private Sub Ribbon_Main_Load(sender As Object, e As RibbonUIEventArgs) Handles MyBase.Load
+    Private Sub Ribbon_MailRead_Load(sender As Object, e As RibbonUIEventArgs) Handles MyBase.Load
         Group1.Visible = If(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email", "Show_GoToEmailsFolderButton", True), True)
     End Sub
 
@@ -29,12 +29,12 @@ Public Class Ribbon_Inspector_MailRead
             .ActiveExplorer.CurrentFolder = oFolderOfThisEmail
         End With
         ' Selection waits for the 200 ms tick so the folder switch completes first.
-        Timer1.Enabled = True
+        Timer_SelectThisEmail.Enabled = True
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+    Private Sub Timer_SelectThisEmail_Tick(sender As Object, e As EventArgs) Handles Timer_SelectThisEmail.Tick
         ' Disabled at once so each click selects only once.
-        Timer1.Enabled = False
+        Timer_SelectThisEmail.Enabled = False
 
         With gappOutlook
             .ActiveExplorer.ClearSelection()

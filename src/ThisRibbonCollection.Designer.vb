@@ -8,7 +8,7 @@ Friend NotInheritable Class ThisRibbonCollection
     Inherits Microsoft.Office.Tools.Ribbon.RibbonCollectionBase
 
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Friend ReadOnly Property NewRibbon() As Outlook_Booster.Ribbon_Inspector_MailRead
+    Friend ReadOnly Property Ribbon_MailRead() As Outlook_Booster.Ribbon_Inspector_MailRead
         Get
             Return Me.GetRibbon(Of Outlook_Booster.Ribbon_Inspector_MailRead)()
         End Get
