@@ -87,8 +87,8 @@ Public Class Ribbon_Explorer
 
         'Remove all Columns and add 2 columns to the table, these are needed to retrieve item(s) from store.
         oColumns.RemoveAll()
-        Dim oColumn As Outlook.Column = oColumns.Add("EntryID")
-        oColumn = oColumns.Add("http://schemas.microsoft.com/mapi/string/{00020329-0000-0000-C000-000000000046}/ShutDownMachine/0x0000001E")
+        oColumns.Add("EntryID")
+        oColumns.Add("http://schemas.microsoft.com/mapi/string/{00020329-0000-0000-C000-000000000046}/ShutDownMachine/0x0000001E")
 
         'Search for prope with value 1
         oMessagesTable = oMessagesTable.Restrict("@SQL=(http://schemas.microsoft.com/mapi/string/{00020329-0000-0000-C000-000000000046}/ShutDownMachine/0x0000001E = '1')")
