@@ -15,10 +15,10 @@ Module modChangeEmailImportance
 
         For Each oItem In gappOutlook.ActiveExplorer.Selection
             If direction = enuEmailImportance.Up And oItem.Importance < Outlook.OlImportance.olImportanceHigh Then
-                oItem.Importance = CType(oItem.Importance + 1, Outlook.OlImportance)
+                oItem.Importance = oItem.Importance + 1
                 oItem.Save()
             ElseIf direction = enuEmailImportance.Down And oItem.Importance > Outlook.OlImportance.olImportanceLow Then
-                oItem.Importance = CType(oItem.Importance - 1, Outlook.OlImportance)
+                oItem.Importance = oItem.Importance - 1
                 oItem.Save()
             End If
         Next
