@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
-''' <summary>Job 12: "Go to Email's folder" from a read window.</summary>
+''' <summary>"Go to Email's folder" from a read window.</summary>
 Public Class GoToFolderTests
     Private Shared Function OpenReceived(o As Outlook) As OP.MailItem
         Dim mail = o.App.Receive("Note")

@@ -1,7 +1,7 @@
 Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
-''' <summary>Jobs 2 to 4: the importance buttons of the Explorer ribbon.</summary>
+''' <summary>The importance buttons of the Explorer ribbon.</summary>
 Public Class ImportanceTests
     <Fact>
     Public Sub IncreaseRaisesEachSelectedMailOneStepAndStopsAtHigh()

@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
-''' <summary>Job 8: Send with options for an inline reply in the Reading Pane.</summary>
+''' <summary>Send with options for an inline reply in the Reading Pane.</summary>
 Public Class InlineReplyTests
     Private Shared Function StartReply(o As Outlook) As OP.MailItem
         Dim reply = o.App.Receive("Question").Reply()

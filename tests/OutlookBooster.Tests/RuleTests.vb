@@ -1,7 +1,7 @@
 Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
-''' <summary>Job 9: the folder for the saved copy (the send rule), and accounts that are not Exchange.</summary>
+''' <summary>The folder for the saved copy (the send rule), and accounts that are not Exchange.</summary>
 Public Class RuleTests
     Private Const Refused As String = "Copying into folder requires that the target folder is within Exchange mail account"
 

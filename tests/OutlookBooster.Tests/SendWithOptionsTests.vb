@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
-''' <summary>Jobs 7 and 10: Send with options from a compose window, and what the dialog remembers.</summary>
+''' <summary>Send with options from a compose window, and what the dialog remembers.</summary>
 Public Class SendWithOptionsTests
     <Fact>
     Public Sub ADelayButtonSendsTheMailDeferredAndClosesTheComposeWindow()

@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
-''' <summary>Jobs 5 and 6: the Settings and About dialogs of the Explorer ribbon.</summary>
+''' <summary>The Settings and About dialogs of the Explorer ribbon.</summary>
 Public Class SettingsAndAboutTests
     <Fact>
     Public Sub SettingsShowsTheStoredValuesAndItsCloseStoresThemAndHidesTheGroup()

@@ -3,7 +3,7 @@ Imports Outlook_Booster
 Imports OP = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' Job 11: turn off the PC once a flagged mail is in Sent Items. Only the stand-in shutdown.exe in
+''' Turn off the PC once a flagged mail is in Sent Items. Only the stand-in shutdown.exe in
 ''' stubs/ is reached; it writes its arguments to the log.
 ''' </summary>
 Public Class ShutDownTests

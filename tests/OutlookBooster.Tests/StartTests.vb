@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports Outlook_Booster
 
-''' <summary>Job 1: the add-in starts, seeds its settings and loads the Explorer ribbon.</summary>
+''' <summary>The add-in starts, seeds its settings and loads the Explorer ribbon.</summary>
 Public Class StartTests
     <Fact>
     Public Sub StartSeedsTheDefaultsAndShowsTheImportanceGroup()
