@@ -11,9 +11,9 @@ Public Class frmSendWithOptions
     Dim mstrFolder As String
 
     Private Sub frmSendWithOptions_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim vntstrDelayButtons_WhichWillHaveFocusByDefault As String
+        Dim strDelayButtons_WhichWillHaveFocusByDefault As String
         Dim vntSaveMessageCopy_DefaultValue As Object
-        Dim vntDelayButtons_WhichWasUsedLastTime As String
+        Dim strDelayButtons_WhichWasUsedLastTime As String
         Dim blnFoundText As Boolean
         Dim objControl As Control
 
@@ -36,17 +36,17 @@ Public Class frmSendWithOptions
             RadioButtonDefaultValue_Checked.Checked = True
         End If
 
-        vntstrDelayButtons_WhichWillHaveFocusByDefault = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "DelayButtons_WhichWillHaveFocusByDefault", "")
-        vntDelayButtons_WhichWasUsedLastTime = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "DelayButtons_WhichWasUsedLastTime", "")
+        strDelayButtons_WhichWillHaveFocusByDefault = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "DelayButtons_WhichWillHaveFocusByDefault", "")
+        strDelayButtons_WhichWasUsedLastTime = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Aid4Email\SendWithOptions", "DelayButtons_WhichWasUsedLastTime", "")
         ' The combo is a DropDownList, so text that matches no item, such as the empty first-run
         ' value, selects nothing.
-        cboDelayButtons_WhichWillHaveFocusByDefault.Text = vntstrDelayButtons_WhichWillHaveFocusByDefault
+        cboDelayButtons_WhichWillHaveFocusByDefault.Text = strDelayButtons_WhichWillHaveFocusByDefault
 
         blnFoundText = False
         ' The saved combo text is matched against button Text in Case Else. The combo items must
         ' stay spelled exactly like the button captions, or no button is found and the 2 min
         ' fallback applies.
-        Select Case vntstrDelayButtons_WhichWillHaveFocusByDefault
+        Select Case strDelayButtons_WhichWillHaveFocusByDefault
             Case "Remember last selection"
                 For Each objControl In GroupBoxSendMessageWithDelayOf.Controls
                     ' The type test skips Label4 and the combo box, which share this group box
@@ -54,7 +54,7 @@ Public Class frmSendWithOptions
                     If objControl.GetType = GetType(Button) Then
                         ' The last-used value is a control Name written by the Closed handler, so
                         ' it is compared with Name rather than Text.
-                        If objControl.Name = vntDelayButtons_WhichWasUsedLastTime Then
+                        If objControl.Name = strDelayButtons_WhichWasUsedLastTime Then
                             objControl.Select()
                             blnFoundText = True
                             Exit For
@@ -68,7 +68,7 @@ Public Class frmSendWithOptions
             Case Else
                 For Each objControl In GroupBoxSendMessageWithDelayOf.Controls
                     If objControl.GetType = GetType(Button) Then
-                        If objControl.Text = vntstrDelayButtons_WhichWillHaveFocusByDefault Then
+                        If objControl.Text = strDelayButtons_WhichWillHaveFocusByDefault Then
                             objControl.Select()
                             blnFoundText = True
                             Exit For
